@@ -13,7 +13,7 @@ Partial Class Main
         components = New ComponentModel.Container
         ComboBox_Channel = New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(12, 12), .Width = 160}
         ComboBox_Channel.Items.AddRange({"Aggression", "Metal", "Grit", "Metal Masters"})
-        PictureBox_Album = New PictureBox With {.Location = New Point(12, 44), .Size = New Size(160, 160), .SizeMode = PictureBoxSizeMode.Zoom}
+        PictureBox_Album = New PictureBox With {.Location = New Point(12, 44), .Size = New Size(160, 160), .SizeMode = PictureBoxSizeMode.Zoom, .WaitOnLoad = True}
         Label_Song = New Label With {.Location = New Point(184, 44), .AutoSize = True}
         Label_Artist = New Label With {.Location = New Point(184, 72), .AutoSize = True}
         Label_Album = New Label With {.Location = New Point(184, 100), .AutoSize = True}
