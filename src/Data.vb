@@ -23,7 +23,7 @@ Public Class Data
             Main.Str = response.GetResponseStream()
             Main.srRead = New System.IO.StreamReader(Main.Str)
 
-            While Not (Main.srRead.Peek() = -1)
+            While Not Main.srRead.EndOfStream
                 Dim line As String = Main.srRead.ReadLine()
                 ' Image lines containing "ZenbeTec Metal" are passed over, so the cover comes from
                 ' a different img line.

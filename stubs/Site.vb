@@ -31,9 +31,10 @@ Public Module Site
                     cover.Save(png, Drawing.Imaging.ImageFormat.Png)
                     body = png.ToArray()
                 End If
-                ' In one write, so that RennoRix's reader gets it whole.
-                Dim answer = Text.Encoding.ASCII.GetBytes($"HTTP/1.0 {status}{vbCrLf}Content-Length: {body.Length}{vbCrLf}{vbCrLf}").Concat(body).ToArray()
-                stream.Write(answer, 0, answer.Length)
+                ' Split after a line, with a pause, as over a slow network.
+                Dim answer = Text.Encoding.ASCII.GetBytes($"HTTP/1.0 {status}{vbCrLf}Content-Length: {body.Length}{vbCrLf}{vbCrLf}").Concat(body).ToArray(), half = Array.IndexOf(answer, CByte(10), answer.Length \ 2) + 1
+                stream.Write(answer, 0, half) : Threading.Thread.Sleep(100)
+                stream.Write(answer, half, answer.Length - half)
             End Using
         Loop
     End Sub
