@@ -28,7 +28,6 @@ Public Class Data
                 ' Image lines containing "ZenbeTec Metal" are passed over, so the cover comes from
                 ' a different img line.
                 If line.Contains("<img src=") And Not line.Contains("ZenbeTec Metal") Then
-                    Main.Album_Image = line
                     Main.Album_Image = line.Substring(line.IndexOf("<img src="))
                     ' Drops the 9 characters of "<img src=" plus the opening quote.
                     Main.Album_Image = Main.Album_Image.Substring(10)
