@@ -66,8 +66,8 @@ Public Class Data
             Main.srRead.Close()
             Main.Str.Close()
             response.Close()
-        Catch www As WebException
-            Main.NotifyIcon_Main.BalloonTipText = www.Message
+        Catch ex As WebException
+            Main.NotifyIcon_Main.BalloonTipText = ex.Message
             Main.NotifyIcon_Main.ShowBalloonTip(8000)
             ' The balloon has already taken this text, so it can be cleared straight away.
             Main.NotifyIcon_Main.BalloonTipText = Nothing
